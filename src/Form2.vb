@@ -19,7 +19,7 @@ Public Class Form2
         Dim ExifProcess As Process = New Process
         Dim ExifStartInfo As ProcessStartInfo = New ProcessStartInfo
         ' A relative path, so exiftool.exe is looked up in the current working directory.
-        ExifStartInfo.FileName = ".\exiftool.exe "
+        ExifStartInfo.FileName = Path.Combine(".", "exiftool.exe")
         ExifStartInfo.UseShellExecute = False
         ExifStartInfo.CreateNoWindow = True
         ' The path is quoted so spaces in folder or file names reach exiftool as one argument.
@@ -251,9 +251,8 @@ Public Class Form2
         Dim imageFolder As FolderBrowserDialog = Form1.imageFolder
         Dim currentImageText As Shape
         Dim classid = New Guid("91493441-5A91-11CF-8700-00AA0060263B")
-        ' PowerPoint is started through COM by class id and shown so the user sees the deck being
-        ' built.
-        Dim PPapp As Microsoft.Office.Interop.PowerPoint.Application = CType(Activator.CreateInstance(Type.GetTypeFromCLSID(classid)), Microsoft.Office.Interop.PowerPoint.Application)
+        ' PowerPoint is started by its ProgId and shown so the user sees the deck being built.
+        Dim PPapp As Microsoft.Office.Interop.PowerPoint.Application = CType(CreateObject("PowerPoint.Application"), Microsoft.Office.Interop.PowerPoint.Application)
         PPapp.Visible = Microsoft.Office.Core.MsoTriState.msoTrue
 
         Dim pres As Microsoft.Office.Interop.PowerPoint.Presentation = PPapp.Presentations.Add(Microsoft.Office.Core.MsoTriState.msoTrue)
