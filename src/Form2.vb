@@ -44,6 +44,8 @@ Public Class Form2
             line = ExifReader.ReadLine
             ExifOutput = ExifOutput + line + vbCrLf
         End While
+        ExifProcess.WaitForExit()
+        ExifProcess.Dispose()
 
         Return ExifOutput
     End Function
@@ -58,7 +60,7 @@ Public Class Form2
         Dim strings As System.Array = metadata.Split(vbNewLine.ToArray(), StringSplitOptions.RemoveEmptyEntries)
         Dim returnStrings As New List(Of String)
         Dim strLocation As String() = {"Location", "City", "State", "Country"}
-        Dim strIPTClocation As String() = {"Sub-Location", "Province-State", "Country-PrimaryLocationName"}
+        Dim strIPTClocation As String() = {"Sub-location", "Province-State", "Country-Primary Location Name"}
 
 
         For Each field As Object In checkedFields
@@ -135,7 +137,7 @@ Public Class Form2
         For Each line As String In strings
             Dim lineComp = Split(line, ":", 2)
             Dim comp = Trim(lineComp(0))
-            If StrComp(comp, "XMPToolkit") <> 0 Then
+            If StrComp(comp, "XMP Toolkit") = 0 Then
                 fields = checkBoxesXMP()
                 Return parse(metadata, fields)
             End If
@@ -145,7 +147,7 @@ Public Class Form2
         For Each line As String In strings
             Dim lineComp = Split(line, ":", 2)
             Dim comp = Trim(lineComp(0))
-            If StrComp(comp, "ApplicationRecordVersion") <> 0 Then
+            If StrComp(comp, "Application Record Version") = 0 Then
                 fields = checkBoxesIPTC()
                 Return parse(metadata, fields)
             End If
@@ -190,7 +192,7 @@ Public Class Form2
         Dim iptcNames(5) As String
 
         If TitleCheck.Checked Then
-            iptcNames(0) = "ObjectName"
+            iptcNames(0) = "Object Name"
         End If
 
         If DescCaptCheck.Checked Then
@@ -206,7 +208,7 @@ Public Class Form2
         End If
 
         If CopyrightCheck.Checked Then
-            iptcNames(4) = "CopyrightNotice"
+            iptcNames(4) = "Copyright Notice"
         End If
 
 
@@ -224,7 +226,7 @@ Public Class Form2
 
 
         If DescCaptCheck.Checked Then
-            exifNames(1) = "ImageDescription"
+            exifNames(1) = "Image Description"
         End If
 
         If LocationCheck.Checked Then

@@ -36,13 +36,16 @@ Public Class FormsTests
         Assert.True(forms.Form3.Visible)
     End Sub
 
-    ''' <summary>Makes a folder of two tagged pictures, an empty .jpg and a .txt file, ticks the
-    ''' fields and clicks Create Slideshow; returns what the PowerPoint stand-in wrote.</summary>
+    ''' <summary>Makes a folder of two XMP-tagged pictures, an IPTC-tagged one, an EXIF-tagged one,
+    ''' an empty .jpg and a .txt file, ticks the fields and clicks Create Slideshow; returns what
+    ''' the PowerPoint stand-in wrote.</summary>
     Private Function CreateSlideshow(title As Boolean, keywordsAndCopyright As Boolean) As String
         Dim folder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(folder)
         Picture(folder, "wide.jpg", 2000, 1000, "-XMP-dc:Title=Harbour -XMP-dc:Description=Boats -XMP-photoshop:City=Bergen -XMP-dc:Subject=boats -XMP-dc:Rights=CC-BY")
         Picture(folder, "tall.jpg", 300, 900, "-XMP-dc:Title=Tower")
+        Picture(folder, "iptc.jpg", 300, 200, "-IPTC:ObjectName=Pier -IPTC:Headline=Ships -IPTC:Sub-location=Quay -IPTC:Province-State=Vestland -IPTC:Country-PrimaryLocationName=Norway -IPTC:CopyrightNotice=Ann")
+        Picture(folder, "exif.jpg", 300, 200, "-EXIF:ImageDescription=Dock -EXIF:Copyright=Bob")
         File.WriteAllBytes(Path.Combine(folder, "empty.jpg"), {})
         File.WriteAllText(Path.Combine(folder, "notes.txt"), "no picture")
 
@@ -72,13 +75,15 @@ Public Class FormsTests
     <Fact>
     Public Sub CreateSlideshowMakesASlideForEachPictureWithTheTickedFields()
         Dim deck = CreateSlideshow(True, False)
-        Assert.Equal(2, deck.Split({"added with layout"}, StringSplitOptions.None).Length - 1)
+        Assert.Equal(4, deck.Split({"added with layout"}, StringSplitOptions.None).Length - 1)
         Assert.Contains(": picture wide.jpg, 960 x 480 at left 0, top 30" & Environment.NewLine, deck)
         Assert.Contains(": picture tall.jpg, 180 x 540 at left 390, top 0" & Environment.NewLine, deck)
         Assert.DoesNotContain("empty.jpg", deck)
         Assert.DoesNotContain("notes.txt", deck)
         Assert.Contains("Title:\r\n Harbour\r\n\r\nDescription:\r\n Boats\r\n\r\nCity:\r\n Bergen\r\n\r\n""", deck)
         Assert.Contains("notes: notes body ""Title:\r\n Tower\r\n\r\n""", deck)
+        Assert.Contains("notes: notes body ""Object Name:\r\n Pier\r\n\r\nHeadline:\r\n Ships\r\n\r\nSub-location:\r\n Quay\r\n\r\nProvince-State:\r\n Vestland\r\n\r\nCountry-Primary Location Name:\r\n Norway\r\n\r\n""", deck)
+        Assert.Contains("notes: notes body ""Image Description:\r\n Dock\r\n\r\n""", deck)
     End Sub
 
     <Fact>
@@ -86,6 +91,8 @@ Public Class FormsTests
         Dim deck = CreateSlideshow(False, True)
         Assert.Contains("Subject:\r\n boats\r\n\r\n", deck)
         Assert.Contains("Rights:\r\n CC-BY\r\n\r\n", deck)
+        Assert.Contains("Copyright Notice:\r\n Ann\r\n\r\n", deck)
+        Assert.Contains("Copyright:\r\n Bob\r\n\r\n", deck)
         Assert.DoesNotContain("Title:", deck)
     End Sub
 
