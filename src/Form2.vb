@@ -249,10 +249,8 @@ Public Class Form2
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
         Dim fields As String() = {"Image Width", "Image Height"}
-        Dim metadata As String
         Dim imageFolder As FolderBrowserDialog = Form1.imageFolder
         Dim currentImageText As Shape
-        Dim classid = New Guid("91493441-5A91-11CF-8700-00AA0060263B")
         ' PowerPoint is started by its ProgId and shown so the user sees the deck being built.
         Dim PPapp As Microsoft.Office.Interop.PowerPoint.Application = CType(CreateObject("PowerPoint.Application"), Microsoft.Office.Interop.PowerPoint.Application)
         PPapp.Visible = Microsoft.Office.Core.MsoTriState.msoTrue
