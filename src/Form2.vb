@@ -65,21 +65,15 @@ Public Class Form2
 
         For Each field As Object In checkedFields
             If field = "Location" Then
-                Dim callbackHidden As String
-                For Each strHidden As String In strLocation
+                For Each locationTag As String In strLocation
                     For Each line As String In strings
                         ' The limit of 2 keeps values that contain colons, such as "12:30:00", in
                         ' one piece.
                         Dim lineComp = Split(line, ":", 2)
-                        Dim compHidden = Trim(lineComp(0))
+                        Dim comp = Trim(lineComp(0))
                         ' StrComp here is an exact, case-sensitive match on the trimmed tag name.
-                        If StrComp(compHidden, strHidden) = 0 Then
+                        If StrComp(comp, locationTag) = 0 Then
                             'code handles the difference between how exiftool handles location given to older versions of powerpoint
-                            callbackHidden = ""
-                            For i As Integer = 1 To lineComp.Length - 1
-                                callbackHidden = callbackHidden & lineComp(0 + i)
-                            Next
-
                             ' Entries are "Name:" newline value newline, and the value keeps its
                             ' leading space.
                             returnStrings.Add(Trim(lineComp(0)) & ":" & vbNewLine & lineComp(1) & vbNewLine)
@@ -87,11 +81,11 @@ Public Class Form2
                     Next
                 Next
             ElseIf field = "Sub-Location" Then
-                For Each strHidden As String In strIPTClocation
+                For Each locationTag As String In strIPTClocation
                     For Each line As String In strings
                         Dim lineComp = Split(line, ":", 2)
-                        Dim compHidden = Trim(lineComp(0))
-                        If StrComp(compHidden, strHidden) = 0 Then
+                        Dim comp = Trim(lineComp(0))
+                        If StrComp(comp, locationTag) = 0 Then
                             'code handles the difference between how exiftool handles location given to older versions of powerpoint
                             returnStrings.Add(Trim(lineComp(0)) & ":" & vbNewLine & lineComp(1) & vbNewLine)
 
