@@ -244,7 +244,7 @@ Public Class Form2
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
         Dim fields As String() = {"Image Width", "Image Height"}
         Dim imageFolder As FolderBrowserDialog = Form1.imageFolder
-        Dim currentImageText As Shape
+        Dim currentPicture As Shape
         ' PowerPoint is started by its ProgId and shown so the user sees the deck being built.
         Dim PPapp As Microsoft.Office.Interop.PowerPoint.Application = CType(CreateObject("PowerPoint.Application"), Microsoft.Office.Interop.PowerPoint.Application)
         PPapp.Visible = Microsoft.Office.Core.MsoTriState.msoTrue
@@ -309,25 +309,25 @@ Public Class Form2
 
                     ' The picture is embedded, not linked. It starts at the pixel size read from
                     ' the metadata, used as points, and is resized and centred below.
-                    currentImageText = currSlide.Shapes.AddPicture(imageFolder.SelectedPath & "\" & currentImage, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoTrue, 1, 1, width, height)
+                    currentPicture = currSlide.Shapes.AddPicture(imageFolder.SelectedPath & "\" & currentImage, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoTrue, 1, 1, width, height)
 
                     'image formating, The presentation will orient the image perpendicular to how its relative width and height are handled. Rules are described in ReadMe_v1 file and code is self explanatory
-                    currentImageText.LockAspectRatio = Microsoft.Office.Core.MsoTriState.msoTrue
+                    currentPicture.LockAspectRatio = Microsoft.Office.Core.MsoTriState.msoTrue
                     ' Aspect ratio is locked first, so setting one side rescales the other. Only
                     ' the longer side is checked: a 4000 x 3000 image on a slide W wide becomes W
                     ' x 0.75W.
                     If width >= height Then
                         If width > pres.PageSetup.SlideWidth Then
-                            currentImageText.Width = pres.PageSetup.SlideWidth
+                            currentPicture.Width = pres.PageSetup.SlideWidth
                         End If
                     Else
                         If height > pres.PageSetup.SlideHeight Then
-                            currentImageText.Height = pres.PageSetup.SlideHeight
+                            currentPicture.Height = pres.PageSetup.SlideHeight
                         End If
                     End If
                     ' Centring uses the size after any shrinking.
-                    currentImageText.Top = (pres.PageSetup.SlideHeight / 2) - (currentImageText.Height / 2)
-                    currentImageText.Left = (pres.PageSetup.SlideWidth / 2) - (currentImageText.Width / 2)
+                    currentPicture.Top = (pres.PageSetup.SlideHeight / 2) - (currentPicture.Height / 2)
+                    currentPicture.Left = (pres.PageSetup.SlideWidth / 2) - (currentPicture.Width / 2)
 
                     imageIndex = imageIndex + 1
 
